@@ -1,0 +1,86 @@
+''' <summary>
+''' Job 18: writing the Xtra's sources from the shipped templates.
+''' </summary>
+Public Class ExportTests
+
+    ' Foo returns integer and takes integer x and string s; Bar returns string and takes nothing.
+    Private Shared Function WithTwoMethods() As XtraRecipe_Form
+        Dim f = Started()
+        f.XtraName_Box.Text = "Sample"
+        f.AddMethod_BT.PerformClick()
+        MouseDown(f.MethodName_Box, MouseButtons.Left)
+        f.MethodName_Box.Text = "Foo"
+        f.RtrInt_RBT.PerformClick()
+        f.AddArg_BT.PerformClick()
+        MouseDown(f.ArgName_Box, MouseButtons.Left)
+        f.ArgName_Box.Text = "x"
+        f.AddArg_BT.PerformClick()
+        MouseDown(f.ArgName_Box, MouseButtons.Left)
+        f.ArgName_Box.Text = "s"
+        f.ArgStr_RBT.PerformClick()
+        f.AddMethod_BT.PerformClick()
+        MouseDown(f.MethodName_Box, MouseButtons.Left)
+        f.MethodName_Box.Text = "Bar"
+        f.RtrStr_RBT.PerformClick()
+        Return f
+    End Function
+
+    Private Shared Function Export(ByVal f As XtraRecipe_Form) As List(Of String)
+        Return Answering(f, Sub() f.Menu_MakeSource.PerformClick())
+    End Function
+
+    <Fact>
+    Public Sub Export_WritesTheFourSourcesFromTheTemplates()
+        Dim folder = NewFolder()
+        File.WriteAllText(IO.Path.Combine(folder, "keep.txt"), "")
+        Using f = WithTwoMethods()
+            f.SaveDirectry_Box.Text = folder
+            Assert.Equal({"書き出し完了の確認"}, Export(f))
+        End Using
+        Dim h = File.ReadAllLines(IO.Path.Combine(folder, "XtraRecipe.h"))
+        Assert.Contains("    EXTERN_DEFINE_METHOD(MoaError, Foo, (PMoaMmCallInfo))", h)
+        Assert.Contains("    EXTERN_DEFINE_METHOD(MoaError, Bar, (PMoaMmCallInfo))", h)
+        Dim cpp = File.ReadAllLines(IO.Path.Combine(folder, "XtraRecipe.cpp"))
+        Dim versionAt = Array.IndexOf(cpp, """xtra Sample       -- XDK version %s.%s.%s.r%s\n\n"";")
+        Assert.Equal("static char versionFormat[] =", cpp(versionAt - 1))
+        Assert.Contains("          ""Foo object me, integer x, string s\n""", cpp)
+        Assert.Contains("          ""Bar object me\n""", cpp)
+        Assert.Contains("     m_Foo,", cpp)
+        Assert.Contains("          case m_Bar:", cpp)
+        Assert.Contains("STDMETHODIMP XtraRecipe_IMoaMmXScript::Foo (PMoaMmCallInfo pCall)", cpp)
+        Assert.Contains("          returnValue = C_Foo( x , s );", cpp)
+        Assert.Contains("          C_Bar( returnValue );", cpp)
+        Assert.Contains("    DllGetClassObject   PRIVATE", File.ReadAllLines(IO.Path.Combine(folder, "XtraRecipe.def")))
+        Dim yourCode = File.ReadAllLines(IO.Path.Combine(folder, "YourCode.h"))
+        Assert.Contains("long C_Foo( long x , char *s );", yourCode)
+        Assert.Contains("void C_Bar( char *returnValue );", yourCode)
+    End Sub
+
+    <Fact>
+    Public Sub Export_ToAMissingFolderShowsTheErrorAndWritesNothing()
+        Dim folder = NewFolder()
+        Using f = WithTwoMethods()
+            f.SaveDirectry_Box.Text = IO.Path.Combine(folder, "missing")
+            Assert.Equal({"書き出しエラー"}, Export(f))
+        End Using
+        Assert.Empty(Directory.GetFileSystemEntries(folder))
+    End Sub
+
+    <Fact>
+    Public Sub Export_DotPathIsTakenFromTheProgramsFolder()
+        Dim name = IO.Path.GetRandomFileName()
+        Dim folder = IO.Path.Combine(Environment.CurrentDirectory, name)
+        Directory.CreateDirectory(folder)
+        File.WriteAllText(IO.Path.Combine(folder, "keep.txt"), "")
+        Try
+            Using f = WithTwoMethods()
+                f.SaveDirectry_Box.Text = ".\" & name
+                Assert.Equal({"書き出し完了の確認"}, Export(f))
+            End Using
+            Assert.True(File.Exists(IO.Path.Combine(folder, "YourCode.h")))
+        Finally
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+End Class
