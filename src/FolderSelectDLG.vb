@@ -1,20 +1,16 @@
-Imports System.Windows.Forms.Design.FolderNameEditor
-
 ''' <summary>
-''' Inherits FolderNameEditor only to reach its protected nested FolderBrowser class.
+''' Asks for a folder with the standard folder browser dialog.
 ''' </summary>
 Public Class FolderSelectDLG
-    Inherits FolderNameEditor
 
 
-    Dim fb As FolderBrowser = New FolderBrowser
+    Dim fb As FolderBrowserDialog = New FolderBrowserDialog
 
     Public Function BrowseDialog(ByVal description As String, ByVal owner As Form) As String
         fb.Description = description
-        fb.StartLocation = FolderBrowserFolder.Desktop
-        fb.Style = FolderBrowserStyles.RestrictToDomain
+        fb.RootFolder = Environment.SpecialFolder.Desktop
         If (fb.ShowDialog(owner) = DialogResult.OK) Then
-            Return fb.DirectoryPath
+            Return fb.SelectedPath
         End If
         ' Cancel or any other non-OK result returns an empty string.
         Return String.Empty

@@ -548,13 +548,17 @@ Public Class XtraRecipe_Form
         Dim AA
 
         AA = gMethodNum(gSelectedMethod)(0)(1)
-        ' Values other than the three known types leave the focus where it is.
+        ' Each known type focuses and checks its radio button; Mono does not check a radio button
+        ' on focus. Values other than the three known types leave both where they are.
         If (AA = "void") Then
             RtrVoid_RBT.Focus()
+            RtrVoid_RBT.Checked = True
         ElseIf (AA = "integer") Then
             RtrInt_RBT.Focus()
+            RtrInt_RBT.Checked = True
         ElseIf (AA = "string") Then
             RtrStr_RBT.Focus()
+            RtrStr_RBT.Checked = True
         End If
     End Sub
 
@@ -565,8 +569,10 @@ Public Class XtraRecipe_Form
         AA = gMethodNum(gSelectedMethod)(gSelectedArg + 1)(1)
         If (AA = "integer") Then
             ArgInt_RBT.Focus()
+            ArgInt_RBT.Checked = True
         ElseIf (AA = "string") Then
             ArgStr_RBT.Focus()
+            ArgStr_RBT.Checked = True
         End If
     End Sub
 

@@ -57,6 +57,31 @@ Public Class ExportTests
     End Sub
 
     <Fact>
+    Public Sub Export_ToAnEmptyFolderWritesTheFourFiles()
+        Dim folder = NewFolder()
+        Using f = WithTwoMethods()
+            f.SaveDirectry_Box.Text = folder
+            Assert.Equal({"書き出し完了の確認"}, Export(f))
+        End Using
+        Assert.Equal({"XtraRecipe.cpp", "XtraRecipe.def", "XtraRecipe.h", "YourCode.h"},
+                     Directory.GetFiles(folder).Select(Function(p) IO.Path.GetFileName(p)).OrderBy(Function(n) n, StringComparer.Ordinal))
+    End Sub
+
+    <Fact>
+    Public Sub ChooseOutputFolder_PutsTheAcceptedFolderWithABackslashInTheBox()
+        Using f = Started()
+            f.SetupTab.SelectedTab = f.SaveConfig
+            Answering(f, Sub() f.SaveDirectry_BT.PerformClick(),
+                      Sub(d)
+                          Dim tree = d.Controls.OfType(Of TreeView).First()
+                          tree.SelectedNode = tree.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Personal")
+                          d.AcceptButton.PerformClick()
+                      End Sub)
+            Assert.Equal(Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\", f.SaveDirectry_Box.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Export_ToAMissingFolderShowsTheErrorAndWritesNothing()
         Dim folder = NewFolder()
         Using f = WithTwoMethods()

@@ -68,7 +68,9 @@ Public Class FormTests
             Assert.Equal("MethodName1", f.MethodName_Box.Text)
             Assert.Equal({""}, Items(f.Arg_LBox))
             Assert.Equal("void = MethodName1()", f.PropertyMes2.Text)
+            Assert.True(f.RtrVoid_RBT.Checked)
             ClickItem(f.Method_LBox, 1)
+            Assert.True(f.RtrInt_RBT.Checked)
             Assert.Equal("MethodName2", f.MethodName_Box.Text)
             Assert.Equal({"ArgName1"}, Items(f.Arg_LBox))
             Assert.Equal("integer = MethodName2(ArgName1)", f.PropertyMes2.Text)
@@ -139,14 +141,17 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub SelectArgument_ShowsItsName()
+    Public Sub SelectArgument_ShowsItsNameAndType()
         Using f = Started()
             f.AddMethod_BT.PerformClick()
             f.AddArg_BT.PerformClick()
             f.AddArg_BT.PerformClick()
+            f.ArgStr_RBT.PerformClick()
             ClickItem(f.Arg_LBox, 0)
             Assert.Equal("ArgName1", f.ArgName_Box.Text)
-            Assert.Equal(0, f.Arg_LBox.SelectedIndex)
+            Assert.True(f.ArgInt_RBT.Checked)
+            ClickItem(f.Arg_LBox, 1)
+            Assert.True(f.ArgStr_RBT.Checked)
         End Using
     End Sub
 
