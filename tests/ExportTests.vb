@@ -8,19 +8,15 @@ Public Class ExportTests
         Dim f = Started()
         f.XtraName_Box.Text = "Sample"
         f.AddMethod_BT.PerformClick()
-        MouseDown(f.MethodName_Box, MouseButtons.Left)
-        f.MethodName_Box.Text = "Foo"
+        TypeInto(f.MethodName_Box, "Foo")
         f.RtrInt_RBT.PerformClick()
         f.AddArg_BT.PerformClick()
-        MouseDown(f.ArgName_Box, MouseButtons.Left)
-        f.ArgName_Box.Text = "x"
+        TypeInto(f.ArgName_Box, "x")
         f.AddArg_BT.PerformClick()
-        MouseDown(f.ArgName_Box, MouseButtons.Left)
-        f.ArgName_Box.Text = "s"
+        TypeInto(f.ArgName_Box, "s")
         f.ArgStr_RBT.PerformClick()
         f.AddMethod_BT.PerformClick()
-        MouseDown(f.MethodName_Box, MouseButtons.Left)
-        f.MethodName_Box.Text = "Bar"
+        TypeInto(f.MethodName_Box, "Bar")
         f.RtrStr_RBT.PerformClick()
         Return f
     End Function

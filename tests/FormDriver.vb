@@ -29,6 +29,12 @@ Friend Module FormDriver
         Raise(c, "OnMouseDown", New MouseEventArgs(button, 1, 2, 2, 0))
     End Sub
 
+    ' Typing into a name box after clicking it.
+    Sub TypeInto(ByVal box As TextBox, ByVal text As String)
+        MouseDown(box, MouseButtons.Left)
+        box.Text = text
+    End Sub
+
     Function Items(ByVal box As ListBox) As String()
         Return box.Items.Cast(Of Object).Select(Function(o) CStr(o)).ToArray()
     End Function

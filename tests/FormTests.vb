@@ -82,8 +82,7 @@ Public Class FormTests
         Using f = Started()
             f.AddMethod_BT.PerformClick()
             f.AddMethod_BT.PerformClick()
-            MouseDown(f.MethodName_Box, MouseButtons.Left)
-            f.MethodName_Box.Text = "Foo"
+            TypeInto(f.MethodName_Box, "Foo")
             Assert.Equal({"MethodName1", "Foo"}, Items(f.Method_LBox))
             Assert.Equal("void = Foo()", f.PropertyMes2.Text)
             ' Text set while the list has the focus marker is not written back until a right-click.
@@ -161,8 +160,7 @@ Public Class FormTests
             f.AddMethod_BT.PerformClick()
             f.AddArg_BT.PerformClick()
             f.AddArg_BT.PerformClick()
-            MouseDown(f.ArgName_Box, MouseButtons.Left)
-            f.ArgName_Box.Text = "x"
+            TypeInto(f.ArgName_Box, "x")
             Assert.Equal({"ArgName1", "x"}, Items(f.Arg_LBox))
             Assert.Equal("void = MethodName1(ArgName1, x)", f.PropertyMes2.Text)
             ClickItem(f.Arg_LBox, 0)
