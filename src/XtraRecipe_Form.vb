@@ -62,8 +62,6 @@ Public Class XtraRecipe_Form
         Dim fileNum             ' ファイルのハンドル
         Dim tempText            ' 入力された文字
         Dim inputText As String ' 入力された全体の文字
-        '初期設定
-        c_PreInitialize()
 
         OpenFileDLG.Filter = "XtraRecipeファイル *.txt|*.txt"
         If OpenFileDLG.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -80,6 +78,8 @@ Public Class XtraRecipe_Form
         Else
             Exit Sub
         End If
+        '初期設定
+        c_PreInitialize()
 
         ' The file text passes through HidenText_Box so c_DecodeXtraData can read it line by line.
         HidenText_Box.Text = inputText
@@ -483,10 +483,13 @@ Public Class XtraRecipe_Form
         CC(0) = AA
         CC(1) = BB
         gMethodNum(0) = CC                      'メソッド名、各引数の配列
-        ' This is the process working directory at load time. The XtraRecipe_temp template folder
-        ' and output paths starting with "." are both resolved from it.
-        gApplicationPath = CurDir()             ' このアプリケーションがあるパス
-        gApplicationPath = gApplicationPath & "\"
+        ' This is the process working directory at load time, kept when a recipe is opened later.
+        ' The XtraRecipe_temp template folder and output paths starting with "." are both resolved
+        ' from it.
+        If gApplicationPath Is Nothing Then
+            gApplicationPath = CurDir()             ' このアプリケーションがあるパス
+            gApplicationPath = gApplicationPath & "\"
+        End If
         description = "説明：" & vbCrLf & vbCrLf
         description = description & "ソースファイルを保存するディレクトリを選択しておきます。" & vbCrLf & vbCrLf
         description = description & "参照ボタンから絶対パスで指定するか、" & vbCrLf
@@ -658,7 +661,7 @@ Public Class XtraRecipe_Form
                     If flg = 1 Then
                         ' Name and directory lines are joined with no separator, so a multi-line
                         ' value comes back as one line. Header and footer lines each keep a line
-                        ' break.
+                        ' break, and the last break is trimmed when the boxes are filled.
                         Xtraname_buffer = Xtraname_buffer + XtraData(i)
                     ElseIf flg = 2 Then
                         XtraHeadainfo_buffer = XtraHeadainfo_buffer & XtraData(i) & vbCrLf
@@ -692,6 +695,8 @@ Public Class XtraRecipe_Form
                 End If          'flagの値が継続
             End If  ' もし空行じゃなければ次の行へ
         Next
+        ' With no method list, the list holds the empty-named method with its placeholder argument.
+        If count = 0 Then NewMethodNum(0) = New Object() {New Object() {"", "void"}, New Object() {"", "integer"}}
         ReDim gMethodNum(count)               ' メソッド名、各引数の配列
         gMethodNum = NewMethodNum
 
@@ -702,8 +707,8 @@ Public Class XtraRecipe_Form
         c_MethodParamPut()
 
         XtraName_Box.Text = Xtraname_buffer
-        HeadaInfo_Box.Text = XtraHeadainfo_buffer
-        FootaInfo_Box.Text = XtraFootainfo_buffer
+        HeadaInfo_Box.Text = XtraHeadainfo_buffer.TrimEnd(vbCrLf.ToCharArray())
+        FootaInfo_Box.Text = XtraFootainfo_buffer.TrimEnd(vbCrLf.ToCharArray())
         SaveDirectry_Box.Text = XtraSaveDir_buffer
         PropertyMes1.Text = NewMethodNum(0)(0)(0)
     End Sub

@@ -97,9 +97,18 @@ Public Class ExportTests
             Using f = WithTwoMethods()
                 f.SaveDirectry_Box.Text = ".\" & name
                 Assert.Equal({"書き出し完了の確認"}, Export(f))
+                ' A Windows file dialog moves the current folder to the recipe's folder; after an
+                ' open there, "." still means the program's folder.
+                Dim recipe = IO.Path.Combine(NewFolder(), "recipe.txt")
+                Answering(f, Sub() f.Menu_RecipeSaveAs.PerformClick(), Sub(d) TypeAndAccept(d, recipe))
+                File.Delete(IO.Path.Combine(folder, "YourCode.h"))
+                Environment.CurrentDirectory = IO.Path.GetDirectoryName(recipe)
+                Answering(f, Sub() f.Menu_RecipeFileOpen.PerformClick(), Sub(d) TypeAndAccept(d, recipe))
+                Assert.Equal({"書き出し完了の確認"}, Export(f))
             End Using
             Assert.True(File.Exists(IO.Path.Combine(folder, "YourCode.h")))
         Finally
+            Environment.CurrentDirectory = IO.Path.GetDirectoryName(folder)
             Directory.Delete(folder, True)
         End Try
     End Sub

@@ -246,13 +246,16 @@ Public Class FormTests
             f.AddArg_BT.PerformClick()
             f.AddArg_BT.PerformClick()
             f.ArgStr_RBT.PerformClick()
+            ' Cancelling the open dialog leaves the list as it was.
+            Answering(f, Sub() f.Menu_RecipeFileOpen.PerformClick())
+            Assert.Equal({"MethodName1", "MethodName2"}, Items(f.Method_LBox))
             Answering(f, Sub() f.Menu_RecipeSaveAs.PerformClick(), Sub(d) TypeAndAccept(d, path))
         End Using
         Using f = Started()
             Answering(f, Sub() f.Menu_RecipeFileOpen.PerformClick(), Sub(d) TypeAndAccept(d, path))
             Assert.Equal("Sample", f.XtraName_Box.Text)
-            Assert.Equal({"head 1", "head 2", ""}, f.HeadaInfo_Box.Lines)
-            Assert.Equal({"foot", ""}, f.FootaInfo_Box.Lines)
+            Assert.Equal({"head 1", "head 2"}, f.HeadaInfo_Box.Lines)
+            Assert.Equal({"foot"}, f.FootaInfo_Box.Lines)
             Assert.Equal(".\out\", f.SaveDirectry_Box.Text)
             Assert.Equal({"MethodName1", "MethodName2"}, Items(f.Method_LBox))
             Assert.Equal("string = MethodName1()", f.PropertyMes2.Text)
@@ -261,6 +264,12 @@ Public Class FormTests
             ' Saving again now overwrites the opened file without a dialog.
             Assert.Empty(Answering(f, Sub() f.Menu_RecipeSave.PerformClick()))
             Assert.Contains("MethodName2:void,ArgName1:integer,ArgName2:string", File.ReadAllLines(path))
+            ' A text with no method list opens with the unnamed method.
+            File.WriteAllLines(path, {"*XtraName*", "Plain"})
+            Answering(f, Sub() f.Menu_RecipeFileOpen.PerformClick(), Sub(d) TypeAndAccept(d, path))
+            Assert.Equal("Plain", f.XtraName_Box.Text)
+            Assert.Equal({""}, Items(f.Method_LBox))
+            Assert.Equal("void = ()", f.PropertyMes2.Text)
         End Using
     End Sub
 
