@@ -695,8 +695,8 @@ Public Class XtraRecipe_Form
                 End If          'flagの値が継続
             End If  ' もし空行じゃなければ次の行へ
         Next
-        ' With no method list, the list holds the empty-named method with its placeholder argument.
-        If count = 0 Then NewMethodNum(0) = New Object() {New Object() {"", "void"}, New Object() {"", "integer"}}
+        ' With no method list, slot 0 keeps the empty-named method that c_PreInitialize has just put.
+        If count = 0 Then NewMethodNum(0) = gMethodNum(0)
         ReDim gMethodNum(count)               ' メソッド名、各引数の配列
         gMethodNum = NewMethodNum
 
