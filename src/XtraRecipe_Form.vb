@@ -182,17 +182,17 @@ Public Class XtraRecipe_Form
     End Sub
 
     ' ヘルプを表示
-    Private Sub XtraName_Box_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles XtraName_Box.Click
+    Private Sub XtraName_Box_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles XtraName_Box.Click
         PropertyMes1.Text = "Xtraの名前を入れます。Directorのinterface()で表示されます。"
     End Sub
 
     ' ヘルプを表示
-    Private Sub HeadaInfo_Box_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles HeadaInfo_Box.Click
+    Private Sub HeadaInfo_Box_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles HeadaInfo_Box.Click
         PropertyMes1.Text = "Xtraの情報を入れます。Directorのinterface()でメソッドより前に表示されます。"
     End Sub
 
     ' ヘルプを表示
-    Private Sub FootaInfo_Box_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles FootaInfo_Box.Click
+    Private Sub FootaInfo_Box_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles FootaInfo_Box.Click
         PropertyMes1.Text = "Xtraの情報を入れます。Directorのinterface()でメソッドより後に表示されます。"
     End Sub
 
@@ -427,34 +427,31 @@ Public Class XtraRecipe_Form
         End If
     End Sub
 
-    ''' <summary>
-    ''' Despite their names, these handlers are wired to Click, not CheckedChanged.
-    ''' </summary>
-    Private Sub RtrVoid_RBT_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RtrVoid_RBT.Click
+    Private Sub RtrVoid_RBT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RtrVoid_RBT.Click
         gMethodNum(gSelectedMethod)(0)(1) = "void"
         c_MethodParamPut()
         c_UpdateRtrRBT()
     End Sub
 
-    Private Sub RtrInt_RBT_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RtrInt_RBT.Click
+    Private Sub RtrInt_RBT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RtrInt_RBT.Click
         gMethodNum(gSelectedMethod)(0)(1) = "integer"
         c_MethodParamPut()
         c_UpdateRtrRBT()
     End Sub
 
-    Private Sub RtrStr_RBT_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RtrStr_RBT.Click
+    Private Sub RtrStr_RBT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RtrStr_RBT.Click
         gMethodNum(gSelectedMethod)(0)(1) = "string"
         c_MethodParamPut()
         c_UpdateRtrRBT()
     End Sub
 
-    Private Sub ArgInt_RBT_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ArgInt_RBT.Click
+    Private Sub ArgInt_RBT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ArgInt_RBT.Click
         gMethodNum(gSelectedMethod)(gSelectedArg + 1)(1) = "integer"
         c_MethodParamPut()
         c_UpdateArgRBT()
     End Sub
 
-    Private Sub ArgStr_RBT_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ArgStr_RBT.Click
+    Private Sub ArgStr_RBT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ArgStr_RBT.Click
         gMethodNum(gSelectedMethod)(gSelectedArg + 1)(1) = "string"
         c_MethodParamPut()
         c_UpdateArgRBT()
