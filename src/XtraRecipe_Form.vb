@@ -326,7 +326,6 @@ Public Class XtraRecipe_Form
         gCurrentFocusBox = "A_AddBOX"
 
         Dim AA(1)
-        Dim tempText
         Dim bhidinArray = gMethodNum(gSelectedMethod)
 
         temp = bhidinArray.length
@@ -341,7 +340,6 @@ Public Class XtraRecipe_Form
         AA(1) = "integer"
         bhidinArray(temp) = AA
         gMethodNum(gSelectedMethod) = bhidinArray
-        tempText = gMethodNum(gSelectedMethod)(temp)(0)
         c_UpdateArg_LBox(gSelectedMethod, temp - 1)
         c_UpdateArgRBT()
         c_MethodParamPut()
@@ -1012,16 +1010,14 @@ Public Class XtraRecipe_Form
     ' ファイルからテンプレートの読み込み
     Private Function c_ReadTemplete(ByVal filePath)
         Dim fileNum             ' ファイルのハンドル
-        Dim returnText As String
         Dim tempText            ' 入力された文字
         Dim inputText As String ' 入力された全体の文字
 
-        returnText = filePath
         inputText = ""
         fileNum = FreeFile()
         ' LineInput drops line endings, and each line is rejoined with vbCrLf, so the result
         ' always ends with one.
-        FileOpen(fileNum, returnText, OpenMode.Input)
+        FileOpen(fileNum, filePath, OpenMode.Input)
         While Not EOF(fileNum)
             tempText = LineInput(fileNum)
             inputText = inputText & tempText & vbCrLf
@@ -1033,15 +1029,11 @@ Public Class XtraRecipe_Form
     ' ファイルにセーブ
     Private Sub c_SaveEncodeFiles(ByVal fileName, ByVal fileText)
         Dim fileNum             ' ファイルのハンドル
-        Dim fF
-        Dim fileText_copy
 
         fileNum = FreeFile()
-        fF = fileName
-        fileText_copy = fileText
         ' Output mode creates the file or replaces its contents.
-        FileOpen(fileNum, fF, OpenMode.Output)
-        Print(fileNum, fileText_copy)
+        FileOpen(fileNum, fileName, OpenMode.Output)
+        Print(fileNum, fileText)
         FileClose(fileNum)
         PropertyMes1.Text = fileNum
     End Sub
