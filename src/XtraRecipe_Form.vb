@@ -326,20 +326,20 @@ Public Class XtraRecipe_Form
         gCurrentFocusBox = "A_AddBOX"
 
         Dim AA(1)
-        Dim bhidinArray = gMethodNum(gSelectedMethod)
+        Dim methodArray = gMethodNum(gSelectedMethod)
 
-        temp = bhidinArray.length
+        temp = methodArray.length
         ' Replace the empty-named placeholder instead of appending after it. temp is then the
         ' array index of the new argument, so the first one is ArgName1 and its list index is temp
         ' - 1.
-        If (temp = 2) And (bhidinArray(1)(0) = "") Then           ' 配列に一つしかない時で、まだ編集してないとき
+        If (temp = 2) And (methodArray(1)(0) = "") Then           ' 配列に一つしかない時で、まだ編集してないとき
             temp = temp - 1
         End If
-        ReDim Preserve bhidinArray(temp)
+        ReDim Preserve methodArray(temp)
         AA(0) = "ArgName" & temp
         AA(1) = "integer"
-        bhidinArray(temp) = AA
-        gMethodNum(gSelectedMethod) = bhidinArray
+        methodArray(temp) = AA
+        gMethodNum(gSelectedMethod) = methodArray
         c_UpdateArg_LBox(gSelectedMethod, temp - 1)
         c_UpdateArgRBT()
         c_MethodParamPut()
@@ -349,12 +349,12 @@ Public Class XtraRecipe_Form
     Private Sub DeleteArg_BT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteArg_BT.Click
         gCurrentFocusBox = "A_DelBOX"
 
-        Dim delMessage, BB
-        Dim hidinArray0 = gMethodNum(gSelectedMethod)
+        Dim delMessage, size
+        Dim methodArray = gMethodNum(gSelectedMethod)
         Dim AA(1)
 
-        AA(0) = hidinArray0(0)
-        temp = hidinArray0.Length
+        AA(0) = methodArray(0)
+        temp = methodArray.Length
         Dim count = 1
         For i = 1 To temp - 1
             ' gSelectedArg is a list index, so array index gSelectedArg + 1 is the one skipped.
@@ -362,33 +362,33 @@ Public Class XtraRecipe_Form
             ' argument slot.
             If (i <> gSelectedArg + 1) And (temp > 2) Then  ' 削除する候補以外だけ追加
                 ReDim Preserve AA(count)
-                AA(count) = hidinArray0(i)
+                AA(count) = methodArray(i)
                 count = count + 1
             Else
-                If (temp = 2) And (hidinArray0(1)(0) <> "") Then
-                    delMessage = hidinArray0(1)(0) & " を削除しました。"
-                    hidinArray0(1)(0) = ""
-                    AA(1) = hidinArray0(1)
+                If (temp = 2) And (methodArray(1)(0) <> "") Then
+                    delMessage = methodArray(1)(0) & " を削除しました。"
+                    methodArray(1)(0) = ""
+                    AA(1) = methodArray(1)
                 Else
-                    If (temp = 2) And (hidinArray0(1)(0) = "") Then
+                    If (temp = 2) And (methodArray(1)(0) = "") Then
                         delMessage = "削除する引数はありません。"
-                        AA(1) = hidinArray0(1)
+                        AA(1) = methodArray(1)
                     Else
-                        delMessage = hidinArray0(i)(0) & " を削除しました。"
+                        delMessage = methodArray(i)(0) & " を削除しました。"
                     End If
                 End If
             End If
         Next
-        BB = AA.Length
-        ReDim hidinArray0(BB - 1)
-        hidinArray0(0) = AA(0)
-        For i = 1 To BB - 1
-            hidinArray0(i) = AA(i)
+        size = AA.Length
+        ReDim methodArray(size - 1)
+        methodArray(0) = AA(0)
+        For i = 1 To size - 1
+            methodArray(i) = AA(i)
         Next
-        gMethodNum(gSelectedMethod) = hidinArray0
-        ' BB - 2 turns the new array length into the list index of the last argument. For example,
-        ' a header plus three arguments gives length 4 and index 2.
-        c_UpdateArg_LBox(gSelectedMethod, BB - 2)
+        gMethodNum(gSelectedMethod) = methodArray
+        ' size - 2 turns the new array length into the list index of the last argument.
+        ' For example, a header plus three arguments gives length 4 and index 2.
+        c_UpdateArg_LBox(gSelectedMethod, size - 2)
         c_UpdateArgRBT()
         PropertyMes2.Text = delMessage
     End Sub
@@ -719,16 +719,16 @@ Public Class XtraRecipe_Form
         Dim gC_def_text
         Dim gC_YourCode_text
 
-        Dim Xname
+        Dim errorMessage
         Dim path As String
-        Dim GetChar
+        Dim pathChar
         Dim Data
 
         ' 書き出し先ディレクトリが指定されているとき
         If Len(gSaveDirectry) > 0 Then
-            GetChar = Microsoft.VisualBasic.Left(gSaveDirectry, 1)
+            pathChar = Microsoft.VisualBasic.Left(gSaveDirectry, 1)
             ' パスの先頭が "." なら実行されているアプリケーション場所から相対パスとして認識する
-            If GetChar = "." Then
+            If pathChar = "." Then
                 path = gApplicationPath & gSaveDirectry
             Else
                 path = gSaveDirectry
@@ -736,8 +736,8 @@ Public Class XtraRecipe_Form
         End If
 
         ' パスの末尾に "\" を付ける
-        GetChar = Microsoft.VisualBasic.Right(path, 1)
-        If GetChar <> "\" Then
+        pathChar = Microsoft.VisualBasic.Right(path, 1)
+        If pathChar <> "\" Then
             path = path & "\"
         End If
 
@@ -746,11 +746,11 @@ Public Class XtraRecipe_Form
         ' Dir returns an empty string when the path does not exist, and generation stops before
         ' any file is written.
         If Data = "" Then
-            Xname = ""
-            Xname = Xname & "書き出しに失敗しました。" & vbCrLf & vbCrLf
-            Xname = Xname & "指定されたディレクトリが見つかりませんでした。" & vbCrLf
-            Xname = Xname & "「書き出し設定」タブの「ソースファイル書き出し先ディレクトリの設定」を確認してください。"
-            MsgBox(Xname, MsgBoxStyle.OkOnly, "書き出しエラー")
+            errorMessage = ""
+            errorMessage = errorMessage & "書き出しに失敗しました。" & vbCrLf & vbCrLf
+            errorMessage = errorMessage & "指定されたディレクトリが見つかりませんでした。" & vbCrLf
+            errorMessage = errorMessage & "「書き出し設定」タブの「ソースファイル書き出し先ディレクトリの設定」を確認してください。"
+            MsgBox(errorMessage, MsgBoxStyle.OkOnly, "書き出しエラー")
             Exit Sub
         End If
 
