@@ -759,14 +759,14 @@ Public Class XtraRecipe_Form
         ' HidenText_Box is hidden and only serves to split text into lines through its Lines
         ' property. Each step overwrites it.
         HidenText_Box.Text = c_ReadTemplete(templeteFilePath)
-        Dim Array0 = HidenText_Box.Lines()
-        Dim length = Array0.Length
+        Dim templateLines = HidenText_Box.Lines()
+        Dim length = templateLines.Length
         Dim text = ""
         Dim buffer0 As String
         For i = 0 To length - 1
             ' The marker must match the template line exactly. It is replaced by one
             ' EXTERN_DEFINE_METHOD line per method, in gMethodNum order.
-            If (Array0(i) = "*EXTERN_DEFINE_METHOD(MoaError, XXXXXX, (PMoaMmCallInfo))*") Then
+            If (templateLines(i) = "*EXTERN_DEFINE_METHOD(MoaError, XXXXXX, (PMoaMmCallInfo))*") Then
                 For ii = 0 To gMethodNum.Length() - 1
                     buffer0 = "    EXTERN_DEFINE_METHOD(MoaError, "
                     buffer0 = buffer0 & gMethodNum(ii)(0)(0)
@@ -774,7 +774,7 @@ Public Class XtraRecipe_Form
                     text = text & buffer0 & vbCrLf
                 Next
             Else
-                text = text & Array0(i) & vbCrLf
+                text = text & templateLines(i) & vbCrLf
             End If
         Next
         gC_h = text
@@ -785,16 +785,16 @@ Public Class XtraRecipe_Form
         '*** XtraRecipe.cpp の作成 ***
         templeteFilePath = gApplicationPath & "XtraRecipe_temp\_temp_cpp_XtraRecipe.txt"
         HidenText_Box.Text = c_ReadTemplete(templeteFilePath)
-        Array0 = HidenText_Box.Lines
-        length = Array0.Length
+        templateLines = HidenText_Box.Lines
+        length = templateLines.Length
         text = ""
         Dim XtraHeadaInfo = HeadaInfo_Box.Lines
         Dim XtraFootaInfo = FootaInfo_Box.Lines
         For i = 0 To length - 1
-            If Array0(i) = "*XtraName*" Then
+            If templateLines(i) = "*XtraName*" Then
                 buffer0 = """xtra " & XtraName_Box.Text & "       -- XDK version %s.%s.%s.r%s\n\n"";"
                 text = text & buffer0
-            ElseIf Array0(i) = "*XtraHeadaInfo*" Then
+            ElseIf templateLines(i) = "*XtraHeadaInfo*" Then
                 buffer0 = ""
                 For ii = 0 To XtraHeadaInfo.Length() - 1
                     ' Each header line becomes a C string literal, so "About" gives "--About\n".
@@ -803,7 +803,7 @@ Public Class XtraRecipe_Form
                 Next
                 text = text & buffer0
                 text = text & "          ""\n""" & vbCrLf
-            ElseIf Array0(i) = "*MsgTable_MethodList*" Then
+            ElseIf templateLines(i) = "*MsgTable_MethodList*" Then
                 buffer0 = vbCrLf
                 ' Each table line lists "object me" first, e.g. "Foo object me, integer x, string
                 ' s". Argument types are written as stored, integer or string.
@@ -819,14 +819,14 @@ Public Class XtraRecipe_Form
                 Next
                 text = text & buffer0
                 text = text & "          ""\n""" & vbCrLf
-            ElseIf Array0(i) = "*XtraFootaInfo*" Then
+            ElseIf templateLines(i) = "*XtraFootaInfo*" Then
                 buffer0 = ""
                 For ii = 0 To XtraFootaInfo.Length() - 1
                     buffer0 = buffer0 & "          ""--" & XtraFootaInfo(ii) & "\n""" & vbCrLf
                 Next
                 text = text & vbCrLf
                 text = text & buffer0
-            ElseIf Array0(i) = "*enum_MethodList*" Then
+            ElseIf templateLines(i) = "*enum_MethodList*" Then
                 buffer0 = ""
                 For ii = 0 To gMethodNum.Length() - 1
                     ' The enum entries m_Name and the case labels below follow the same gMethodNum
@@ -834,7 +834,7 @@ Public Class XtraRecipe_Form
                     buffer0 = buffer0 & "     m_" & gMethodNum(ii)(0)(0) & "," & vbCrLf
                 Next
                 text = text & buffer0
-            ElseIf Array0(i) = "*overRide_MethodList*" Then
+            ElseIf templateLines(i) = "*overRide_MethodList*" Then
                 buffer0 = ""
                 For ii = 0 To gMethodNum.Length() - 1
                     buffer0 = buffer0 & "          case m_" & gMethodNum(ii)(0)(0) & ":" & vbCrLf
@@ -843,7 +843,7 @@ Public Class XtraRecipe_Form
                 Next
                 text = text & buffer0
             Else
-                text = text & Array0(i) & vbCrLf
+                text = text & templateLines(i) & vbCrLf
             End If
         Next
         ' EasyCall定義
@@ -857,29 +857,29 @@ Public Class XtraRecipe_Form
             MethodBoby1 = MethodBoby1 & "{" & vbCrLf
             MethodBoby1 = MethodBoby1 & "     moa_try" & vbCrLf & vbCrLf
             If gMethodNum(i)(1)(0) <> "" Then
-                Dim a0 As String
-                Dim b0
+                Dim argValueName As String
+                Dim argName
                 For ii = 1 To gMethodNum(i).length() - 1
-                    a0 = "argValue" & ii
-                    b0 = gMethodNum(i)(ii)(0)
-                    MethodBoby1 = MethodBoby1 & "          MoaMmValue " & a0 & ";" & vbCrLf
+                    argValueName = "argValue" & ii
+                    argName = gMethodNum(i)(ii)(0)
+                    MethodBoby1 = MethodBoby1 & "          MoaMmValue " & argValueName & ";" & vbCrLf
                     If gMethodNum(i)(ii)(1) = "integer" Then
-                        MethodBoby1 = MethodBoby1 & "          long " & b0 & ";" & vbCrLf
+                        MethodBoby1 = MethodBoby1 & "          long " & argName & ";" & vbCrLf
                         ' Index ii + 1 matches the message table, where "object me" comes before
                         ' the user arguments. The first user argument is therefore read at index
                         ' 2.
-                        MethodBoby1 = MethodBoby1 & "          pciGetArgByIndex( pCall, " & ii + 1 & ", &" & a0 & ");" & vbCrLf
-                        MethodBoby1 = MethodBoby1 & "          pObj->pValueInterface->ValueToInteger( " & "&" & a0 & ", &" & b0 & " );" & vbCrLf & vbCrLf
-                        BoddyCode = BoddyCode & " " & b0 & " "
-                        argPointers = argPointers & " long " & b0 & " "
+                        MethodBoby1 = MethodBoby1 & "          pciGetArgByIndex( pCall, " & ii + 1 & ", &" & argValueName & ");" & vbCrLf
+                        MethodBoby1 = MethodBoby1 & "          pObj->pValueInterface->ValueToInteger( " & "&" & argValueName & ", &" & argName & " );" & vbCrLf & vbCrLf
+                        BoddyCode = BoddyCode & " " & argName & " "
+                        argPointers = argPointers & " long " & argName & " "
                     Else
                         ' String arguments and string results use a 256-element MoaChar buffer
                         ' whose size is passed with sizeof.
-                        MethodBoby1 = MethodBoby1 & "          MoaChar " & b0 & "[256];" & vbCrLf
-                        MethodBoby1 = MethodBoby1 & "          pciGetArgByIndex( pCall, " & ii + 1 & ", &" & a0 & " );" & vbCrLf
-                        MethodBoby1 = MethodBoby1 & "          pObj->pValueInterface->ValueToString( " & "&" & a0 & ", " & b0 & ", sizeof(" & b0 & ") );" & vbCrLf & vbCrLf
-                        BoddyCode = BoddyCode & " " & b0 & " "
-                        argPointers = argPointers & " char *" & b0 & " "
+                        MethodBoby1 = MethodBoby1 & "          MoaChar " & argName & "[256];" & vbCrLf
+                        MethodBoby1 = MethodBoby1 & "          pciGetArgByIndex( pCall, " & ii + 1 & ", &" & argValueName & " );" & vbCrLf
+                        MethodBoby1 = MethodBoby1 & "          pObj->pValueInterface->ValueToString( " & "&" & argValueName & ", " & argName & ", sizeof(" & argName & ") );" & vbCrLf & vbCrLf
+                        BoddyCode = BoddyCode & " " & argName & " "
+                        argPointers = argPointers & " char *" & argName & " "
                     End If
                     If ii <> gMethodNum(i).length() - 1 Then
                         BoddyCode = BoddyCode & ","
@@ -990,20 +990,20 @@ Public Class XtraRecipe_Form
         c_SaveEncodeFiles(outputFileName, gC_YourCode_text)
 
         ' 書き出し完了メッセージ
-        Dim G
-        G = ""
-        G = G & "書き出しに成功しました。" & vbCrLf & vbCrLf
-        G = G & "■保存先ディレクトリ：" & vbCrLf
-        G = G & path & vbCrLf & vbCrLf & vbCrLf
-        G = G & "■書き出したファイル：" & vbCrLf
-        G = G & "「XtraRecipe.def」" & vbCrLf
-        G = G & "「XtraRecipe.cpp」" & vbCrLf
-        G = G & "「XtraRecipe.h」" & vbCrLf
-        G = G & "「YourCode.h」" & vbCrLf & vbCrLf
-        G = G & "このソースファイルをVisualC++のプロジェクトに追加し、" & vbCrLf
-        G = G & "「YourCode.h」で宣言されたメソッドを利用してプログラムを作成することができます。" & vbCrLf
-        G = G & "詳しくはサンプルを参照してください。" & vbCrLf
-        MsgBox(G, MsgBoxStyle.OkOnly, "書き出し完了の確認")
+        Dim doneMessage
+        doneMessage = ""
+        doneMessage = doneMessage & "書き出しに成功しました。" & vbCrLf & vbCrLf
+        doneMessage = doneMessage & "■保存先ディレクトリ：" & vbCrLf
+        doneMessage = doneMessage & path & vbCrLf & vbCrLf & vbCrLf
+        doneMessage = doneMessage & "■書き出したファイル：" & vbCrLf
+        doneMessage = doneMessage & "「XtraRecipe.def」" & vbCrLf
+        doneMessage = doneMessage & "「XtraRecipe.cpp」" & vbCrLf
+        doneMessage = doneMessage & "「XtraRecipe.h」" & vbCrLf
+        doneMessage = doneMessage & "「YourCode.h」" & vbCrLf & vbCrLf
+        doneMessage = doneMessage & "このソースファイルをVisualC++のプロジェクトに追加し、" & vbCrLf
+        doneMessage = doneMessage & "「YourCode.h」で宣言されたメソッドを利用してプログラムを作成することができます。" & vbCrLf
+        doneMessage = doneMessage & "詳しくはサンプルを参照してください。" & vbCrLf
+        MsgBox(doneMessage, MsgBoxStyle.OkOnly, "書き出し完了の確認")
 
     End Sub
 
